@@ -30,7 +30,7 @@ Public Class Form1Tests
     <Fact>
     Public Sub Start_OpensForm1WithEveryRateLoaded()
         Dim listed As String() = Nothing
-        ' The program runs on a thread of its own, as its message loop ends that thread's windows.
+        ' The program runs on a thread of its own: once its message loop ends, that thread shows no more windows.
         Dim program As New Threading.Thread(
             Sub()
                 Dim timer As New Timer With {.Interval = 200}
