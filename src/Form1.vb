@@ -1,7 +1,7 @@
 Public Class Form1
     ''' <summary>
     ''' These hold the downloaded file text, implicitly converted to Double when assigned. Text that
-    ''' is not numeric throws during Load.
+    ''' is not numeric throws during Load, whose Catch shows a message and ends the program.
     ''' </summary>
     Dim 余额宝, 银行活期存款, 银行定期存款_3月, 银行定期存款_6月, 银行定期存款_1年, 银行定期存款_2年, 银行定期存款_3年, 银行定期存款_5年, 申万菱信收益宝A, 南方现金增利货币A, 博时现金收益货币, 广发货币A As Double
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -24,30 +24,36 @@ Public Class Form1
         End With
         ' DownloadFile is synchronous and overwrites the local copy, with a 10 second timeout. The
         ' reads below rely on every file being present first.
-        My.Computer.Network.DownloadFile("http://www.evrato.example/data/huolibao/yuebao.txt", My.Application.Info.DirectoryPath & "\yuebao.txt", "", "", False, 10000, True)
-        My.Computer.Network.DownloadFile("http://www.evrato.example/data/huolibao/yh_huoqi.txt", My.Application.Info.DirectoryPath & "\yh_huoqi.txt", "", "", False, 10000, True)
-        My.Computer.Network.DownloadFile("http://www.evrato.example/data/huolibao/yh_dingqi_3.txt", My.Application.Info.DirectoryPath & "\yh_dingqi_3.txt", "", "", False, 10000, True)
-        My.Computer.Network.DownloadFile("http://www.evrato.example/data/huolibao/yh_dingqi_6.txt", My.Application.Info.DirectoryPath & "\yh_dingqi_6.txt", "", "", False, 10000, True)
-        My.Computer.Network.DownloadFile("http://www.evrato.example/data/huolibao/yh_dingqi_12.txt", My.Application.Info.DirectoryPath & "\yh_dingqi_12.txt", "", "", False, 10000, True)
-        My.Computer.Network.DownloadFile("http://www.evrato.example/data/huolibao/yh_dingqi_24.txt", My.Application.Info.DirectoryPath & "\yh_dingqi_24.txt", "", "", False, 10000, True)
-        My.Computer.Network.DownloadFile("http://www.evrato.example/data/huolibao/yh_dingqi_36.txt", My.Application.Info.DirectoryPath & "\yh_dingqi_36.txt", "", "", False, 10000, True)
-        My.Computer.Network.DownloadFile("http://www.evrato.example/data/huolibao/yh_dingqi_60.txt", My.Application.Info.DirectoryPath & "\yh_dingqi_60.txt", "", "", False, 10000, True)
-        My.Computer.Network.DownloadFile("http://www.evrato.example/data/huolibao/jj_shenwanglin.txt", My.Application.Info.DirectoryPath & "\jj_shenwanglin.txt", "", "", False, 10000, True)
-        My.Computer.Network.DownloadFile("http://www.evrato.example/data/huolibao/jj_nanfangxianjin.txt", My.Application.Info.DirectoryPath & "\jj_nanfangxianjin.txt", "", "", False, 10000, True)
-        My.Computer.Network.DownloadFile("http://www.evrato.example/data/huolibao/jj_boshixianjin.txt", My.Application.Info.DirectoryPath & "\jj_boshixianjin.txt", "", "", False, 10000, True)
-        My.Computer.Network.DownloadFile("http://www.evrato.example/data/huolibao/jj_guangfahuobi.txt", My.Application.Info.DirectoryPath & "\jj_guangfahuobi.txt", "", "", False, 10000, True)
-        余额宝 = My.Computer.FileSystem.ReadAllText(My.Application.Info.DirectoryPath & "\yuebao.txt")
-        银行活期存款 = My.Computer.FileSystem.ReadAllText(My.Application.Info.DirectoryPath & "\yh_huoqi.txt")
-        银行定期存款_3月 = My.Computer.FileSystem.ReadAllText(My.Application.Info.DirectoryPath & "\yh_dingqi_3.txt")
-        银行定期存款_6月 = My.Computer.FileSystem.ReadAllText(My.Application.Info.DirectoryPath & "\yh_dingqi_6.txt")
-        银行定期存款_1年 = My.Computer.FileSystem.ReadAllText(My.Application.Info.DirectoryPath & "\yh_dingqi_12.txt")
-        银行定期存款_2年 = My.Computer.FileSystem.ReadAllText(My.Application.Info.DirectoryPath & "\yh_dingqi_24.txt")
-        银行定期存款_3年 = My.Computer.FileSystem.ReadAllText(My.Application.Info.DirectoryPath & "\yh_dingqi_36.txt")
-        银行定期存款_5年 = My.Computer.FileSystem.ReadAllText(My.Application.Info.DirectoryPath & "\yh_dingqi_60.txt")
-        申万菱信收益宝A = My.Computer.FileSystem.ReadAllText(My.Application.Info.DirectoryPath & "\jj_shenwanglin.txt")
-        南方现金增利货币A = My.Computer.FileSystem.ReadAllText(My.Application.Info.DirectoryPath & "\jj_nanfangxianjin.txt")
-        博时现金收益货币 = My.Computer.FileSystem.ReadAllText(My.Application.Info.DirectoryPath & "\jj_boshixianjin.txt")
-        广发货币A = My.Computer.FileSystem.ReadAllText(My.Application.Info.DirectoryPath & "\jj_guangfahuobi.txt")
+        Try
+            My.Computer.Network.DownloadFile("http://www.evrato.example/data/huolibao/yuebao.txt", My.Application.Info.DirectoryPath & "\yuebao.txt", "", "", False, 10000, True)
+            My.Computer.Network.DownloadFile("http://www.evrato.example/data/huolibao/yh_huoqi.txt", My.Application.Info.DirectoryPath & "\yh_huoqi.txt", "", "", False, 10000, True)
+            My.Computer.Network.DownloadFile("http://www.evrato.example/data/huolibao/yh_dingqi_3.txt", My.Application.Info.DirectoryPath & "\yh_dingqi_3.txt", "", "", False, 10000, True)
+            My.Computer.Network.DownloadFile("http://www.evrato.example/data/huolibao/yh_dingqi_6.txt", My.Application.Info.DirectoryPath & "\yh_dingqi_6.txt", "", "", False, 10000, True)
+            My.Computer.Network.DownloadFile("http://www.evrato.example/data/huolibao/yh_dingqi_12.txt", My.Application.Info.DirectoryPath & "\yh_dingqi_12.txt", "", "", False, 10000, True)
+            My.Computer.Network.DownloadFile("http://www.evrato.example/data/huolibao/yh_dingqi_24.txt", My.Application.Info.DirectoryPath & "\yh_dingqi_24.txt", "", "", False, 10000, True)
+            My.Computer.Network.DownloadFile("http://www.evrato.example/data/huolibao/yh_dingqi_36.txt", My.Application.Info.DirectoryPath & "\yh_dingqi_36.txt", "", "", False, 10000, True)
+            My.Computer.Network.DownloadFile("http://www.evrato.example/data/huolibao/yh_dingqi_60.txt", My.Application.Info.DirectoryPath & "\yh_dingqi_60.txt", "", "", False, 10000, True)
+            My.Computer.Network.DownloadFile("http://www.evrato.example/data/huolibao/jj_shenwanglin.txt", My.Application.Info.DirectoryPath & "\jj_shenwanglin.txt", "", "", False, 10000, True)
+            My.Computer.Network.DownloadFile("http://www.evrato.example/data/huolibao/jj_nanfangxianjin.txt", My.Application.Info.DirectoryPath & "\jj_nanfangxianjin.txt", "", "", False, 10000, True)
+            My.Computer.Network.DownloadFile("http://www.evrato.example/data/huolibao/jj_boshixianjin.txt", My.Application.Info.DirectoryPath & "\jj_boshixianjin.txt", "", "", False, 10000, True)
+            My.Computer.Network.DownloadFile("http://www.evrato.example/data/huolibao/jj_guangfahuobi.txt", My.Application.Info.DirectoryPath & "\jj_guangfahuobi.txt", "", "", False, 10000, True)
+            余额宝 = My.Computer.FileSystem.ReadAllText(My.Application.Info.DirectoryPath & "\yuebao.txt")
+            银行活期存款 = My.Computer.FileSystem.ReadAllText(My.Application.Info.DirectoryPath & "\yh_huoqi.txt")
+            银行定期存款_3月 = My.Computer.FileSystem.ReadAllText(My.Application.Info.DirectoryPath & "\yh_dingqi_3.txt")
+            银行定期存款_6月 = My.Computer.FileSystem.ReadAllText(My.Application.Info.DirectoryPath & "\yh_dingqi_6.txt")
+            银行定期存款_1年 = My.Computer.FileSystem.ReadAllText(My.Application.Info.DirectoryPath & "\yh_dingqi_12.txt")
+            银行定期存款_2年 = My.Computer.FileSystem.ReadAllText(My.Application.Info.DirectoryPath & "\yh_dingqi_24.txt")
+            银行定期存款_3年 = My.Computer.FileSystem.ReadAllText(My.Application.Info.DirectoryPath & "\yh_dingqi_36.txt")
+            银行定期存款_5年 = My.Computer.FileSystem.ReadAllText(My.Application.Info.DirectoryPath & "\yh_dingqi_60.txt")
+            申万菱信收益宝A = My.Computer.FileSystem.ReadAllText(My.Application.Info.DirectoryPath & "\jj_shenwanglin.txt")
+            南方现金增利货币A = My.Computer.FileSystem.ReadAllText(My.Application.Info.DirectoryPath & "\jj_nanfangxianjin.txt")
+            博时现金收益货币 = My.Computer.FileSystem.ReadAllText(My.Application.Info.DirectoryPath & "\jj_boshixianjin.txt")
+            广发货币A = My.Computer.FileSystem.ReadAllText(My.Application.Info.DirectoryPath & "\jj_guangfahuobi.txt")
+        Catch
+            ' End quits here too when the rate server can't be reached, times out or sends no number.
+            MsgBox("无法连接网络，请重试")
+            End
+        End Try
 
     End Sub
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click

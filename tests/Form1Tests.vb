@@ -52,6 +52,27 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub Start_WithoutRateServer_ShowsMessage()
+        Dim proxy As Net.IWebProxy = Net.WebRequest.DefaultWebProxy
+        Dim shown As New Threading.ManualResetEvent(False)
+        Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:1")
+        ' The message stays open, as closing it would let End stop the test run; aborting its thread removes it.
+        Dim program As New Threading.Thread(
+            Sub()
+                Dim timer As New Timer With {.Interval = 200}
+                AddHandler timer.Tick, Sub() If Application.OpenForms.Count > 1 Then timer.Stop() : shown.Set()
+                timer.Start()
+                Call New huolibao.Form1().Show()
+            End Sub) With {.IsBackground = True}
+        program.Start()
+        Dim seen As Boolean = shown.WaitOne(30000)
+        program.Abort()
+        program.Join()
+        Net.WebRequest.DefaultWebProxy = proxy
+        Assert.True(seen)
+    End Sub
+
+    <Fact>
     Public Sub Calculation_ListsEachKindAndFixedTermsFromThreeMonths()
         Using form = Typed("10000", "3")
             form.Button1.PerformClick()
