@@ -5,10 +5,8 @@ Public Class Form1
     ''' </summary>
     Dim 余额宝, 银行活期存款, 银行定期存款_3月, 银行定期存款_6月, 银行定期存款_1年, 银行定期存款_2年, 银行定期存款_3年, 银行定期存款_5年, 申万菱信收益宝A, 南方现金增利货币A, 博时现金收益货币, 广发货币A As Double
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim ConnectStatus As Boolean
-        ConnectStatus = My.Computer.Network.IsAvailable
         ' End quits before the form is shown, so no rates are loaded.
-        If ConnectStatus = False Then
+        If My.Computer.Network.IsAvailable = False Then
             MsgBox("无法连接网络，请重试")
             End
         End If
