@@ -116,6 +116,6 @@ Public Class Form1
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        MsgBox("开发商：Evrato" & vbNewLine & "版本：1.0" & vbNewLine & "网址：www.evrato.example", 0, "获利宝")
+        MsgBox("开发商：Evrato" & vbNewLine & "版本：1.0" & vbNewLine & "网址：www.evrato.example", MsgBoxStyle.OkOnly, "获利宝")
     End Sub
 End Class
