@@ -25,7 +25,8 @@ Module RateServer
                     body = File.ReadAllBytes(filePath)
                     status = "200 OK"
                 End If
-                Dim head As Byte() = Encoding.ASCII.GetBytes("HTTP/1.1 " & status & vbCrLf & "Content-Length: " & body.Length & vbCrLf & "Connection: close" & vbCrLf & vbCrLf)
+                ' Each connection serves one request: a client that came through a proxy reads Proxy-Connection.
+                Dim head As Byte() = Encoding.ASCII.GetBytes("HTTP/1.1 " & status & vbCrLf & "Content-Length: " & body.Length & vbCrLf & "Connection: close" & vbCrLf & "Proxy-Connection: close" & vbCrLf & vbCrLf)
                 stream.Write(head, 0, head.Length)
                 stream.Write(body, 0, body.Length)
             End Using
